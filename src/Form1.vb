@@ -44,6 +44,7 @@ Public Class Form1
         p.Start()
     End Sub
     Private Sub p_Exited(ByVal sender As Object, ByVal e As EventArgs)
+        CType(sender, System.Diagnostics.Process).Close() '終了したプロセスを閉じる
     End Sub
     Private Sub 終了処理()
         tb2text = 止めるプログラムのタイトル.Text
