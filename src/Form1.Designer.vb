@@ -222,6 +222,10 @@ Partial Class Form1
         Me.CB_最小化.Text = "最小化(チェックしたら最小化で起動)"
         Me.CB_最小化.UseVisualStyleBackColor = True
         '
+        'Timer終了送る間隔1sec
+        '
+        Me.Timer終了送る間隔1sec.Interval = 1000
+        '
         'Timer10sec
         '
         Me.Timer10sec.Interval = 10000

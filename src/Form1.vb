@@ -21,7 +21,7 @@ Public Class Form1
         ByVal hwnd As IntPtr, ByVal wMsg As Integer, _
         ByVal wParam As Integer, ByVal lParam As IntPtr) As IntPtr
 
-    Public Declare Function FindWindow Lib "user32.dll" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As String) As Integer
+    Public Declare Function FindWindow Lib "user32.dll" Alias "FindWindowA" (<MarshalAs(UnmanagedType.LPStr)> ByVal lpClassName As String, ByVal lpWindowName As String) As Integer
     Public Declare Function FindWindowEx Lib "user32.dll" Alias "FindWindowExA" (ByVal hwndParent As Integer, ByVal hwndChildAfter As Integer, ByVal lpszClass As String, ByVal lpszWindow As String) As Integer
 
     Private tb2text As String = My.Settings.キャプション
