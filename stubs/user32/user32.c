@@ -41,7 +41,8 @@ static Window client_of(Display *d, Window w, Atom wm_state, int depth)
     Atom type = None; int format; unsigned long n, after; unsigned char *data = NULL;
     XGetWindowProperty(d, w, wm_state, 0, 0, False, AnyPropertyType, &type, &format, &n, &after, &data);
     if (data) XFree(data);
-    if (type != None || depth > 3) return type != None ? w : 0;
+    if (type != None) return w;
+    if (depth > 3) return 0;
     Window root, parent, *children, found = 0; unsigned int count;
     if (!XQueryTree(d, w, &root, &parent, &children, &count)) return 0;
     for (unsigned int i = 0; i < count && !found; i++) found = client_of(d, children[i], wm_state, depth + 1);
@@ -55,10 +56,12 @@ static Display *display;
 static Window found_window;
 static int found_destroyed;
 
+static Display *open_display(void) { return display ? display : (display = XOpenDisplay(NULL)); }
+
 int FindWindowA(const char *class_name, const char *title)
 {
     (void)class_name;
-    Display *d = display ? display : (display = XOpenDisplay(NULL));
+    Display *d = open_display();
     if (!d || !title) return 0;
     int (*old)(Display *, XErrorEvent *) = XSetErrorHandler(ignore_error);
     Atom wm_state = XInternAtom(d, "WM_STATE", False);
@@ -84,7 +87,7 @@ int FindWindowA(const char *class_name, const char *title)
 intptr_t PostMessageA(intptr_t hwnd, int msg, int wparam, intptr_t lparam)
 {
     (void)wparam; (void)lparam;
-    Display *d = display ? display : (display = XOpenDisplay(NULL));
+    Display *d = open_display();
     if (!d || hwnd == 0 || msg != WM_CLOSE) return 0;
     int (*old)(Display *, XErrorEvent *) = XSetErrorHandler(ignore_error);
     XEvent e;
