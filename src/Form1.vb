@@ -41,7 +41,13 @@ Public Class Form1
         AddHandler p.Exited, AddressOf p_Exited '終了を受け取るハンドラを追加
         p.EnableRaisingEvents = True '終了時にExitedイベントが発生するようにする
 
-        p.Start()
+        Try
+            p.Start()
+        Catch ex As System.ComponentModel.Win32Exception
+            p.Close() 'ファイルが無い・実行できない時は何も実行しない
+        Catch ex As InvalidOperationException
+            p.Close() 'ファイルパスが空の時は何も実行しない
+        End Try
     End Sub
     Private Sub p_Exited(ByVal sender As Object, ByVal e As EventArgs)
         CType(sender, System.Diagnostics.Process).Close() '終了したプロセスを閉じる
@@ -114,14 +120,20 @@ Public Class Form1
         CB_自動実行.Checked = My.Settings.CB_自動実行
         CB_最小化.Checked = My.Settings.CB_最小化
 
-        ' Seconds to milliseconds, e.g. 360 gives 360000. The text must be a positive whole
-        ' number.
-        Timer1.Interval = CInt(TextBox確認間隔.Text) * 1000
+        TextBox確認間隔_TextChanged(TextBox確認間隔, EventArgs.Empty)
 
         P内前回更新日時 = My.Settings.前回更新日時
 
     End Sub
 
+    Private Sub TextBox確認間隔_TextChanged(sender As Object, e As EventArgs) Handles TextBox確認間隔.TextChanged
+        ' Seconds to milliseconds, e.g. 360 gives 360000, taken at once. Text that is not a positive
+        ' whole number of seconds keeps the interval in use.
+        Dim 秒 As Integer
+        If Integer.TryParse(TextBox確認間隔.Text, 秒) AndAlso 秒 > 0 AndAlso 秒 <= Integer.MaxValue \ 1000 Then
+            Timer1.Interval = 秒 * 1000
+        End If
+    End Sub
 
     Private Sub CB_自動実行_CheckedChanged(sender As Object, e As EventArgs) Handles CB_自動実行.CheckedChanged
 
@@ -173,12 +185,17 @@ Public Class Form1
 
     ''' <summary>
     ''' Compares the file's last-write time with the one from the previous tick. With "updated"
-    ''' checked, a change runs btn実行; otherwise an unchanged time runs it. A missing file reads as
-    ''' the same fixed time every tick, so it counts as unchanged.
+    ''' checked, a change runs btn実行; otherwise an unchanged time runs it. A missing file, or a path
+    ''' that names none, reads as the same fixed time every tick, so it counts as unchanged.
     ''' </summary>
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
 
-        Dim GetINI2 As Date = File.GetLastWriteTime(TextBox確認ファイルパス.Text)
+        Dim GetINI2 As Date
+        Try
+            GetINI2 = File.GetLastWriteTime(TextBox確認ファイルパス.Text)
+        Catch ex As ArgumentException
+            GetINI2 = Date.FromFileTime(0) '空や使えない文字のパスは無いファイルと同じ時刻
+        End Try
 
         If CHECK_更新されていたら.Checked = True Then
             If P内前回更新日時 <> GetINI2 Then

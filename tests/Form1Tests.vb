@@ -63,6 +63,8 @@ Public Class Form1Tests
         Try
             f.btn実行.PerformClick()
             Assert.True(待つ(Function() 実行回数(script) = 1, 5000))
+            f.実行するファイルパス.Text = script & ".無い"
+            f.btn実行.PerformClick()
         Finally
             f.Close()
         End Try
