@@ -190,26 +190,26 @@ Public Class Form1
     ''' </summary>
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
 
-        Dim GetINI2 As Date
+        Dim 今回更新日時 As Date
         Try
-            GetINI2 = File.GetLastWriteTime(TextBox確認ファイルパス.Text)
+            今回更新日時 = File.GetLastWriteTime(TextBox確認ファイルパス.Text)
         Catch ex As ArgumentException
-            GetINI2 = Date.FromFileTime(0) '空や使えない文字のパスは無いファイルと同じ時刻
+            今回更新日時 = Date.FromFileTime(0) '空や使えない文字のパスは無いファイルと同じ時刻
         End Try
 
         If CHECK_更新されていたら.Checked = True Then
-            If P内前回更新日時 <> GetINI2 Then
+            If P内前回更新日時 <> 今回更新日時 Then
                 btn実行.PerformClick()
             End If
         Else
-            If P内前回更新日時 = GetINI2 Then
+            If P内前回更新日時 = 今回更新日時 Then
                 btn実行.PerformClick()
             End If
         End If
 
         ' The stored time is replaced only after the comparison, so each tick is judged against
         ' the tick before.
-        P内前回更新日時 = GetINI2
+        P内前回更新日時 = 今回更新日時
 
         ' Saved every tick so the comparison carries over a restart of this program (restored in
         ' Load).
