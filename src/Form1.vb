@@ -24,9 +24,6 @@ Public Class Form1
     Public Declare Function FindWindow Lib "user32.dll" Alias "FindWindowA" (<MarshalAs(UnmanagedType.LPStr)> ByVal lpClassName As String, ByVal lpWindowName As String) As Integer
     Public Declare Function FindWindowEx Lib "user32.dll" Alias "FindWindowExA" (ByVal hwndParent As Integer, ByVal hwndChildAfter As Integer, ByVal lpszClass As String, ByVal lpszWindow As String) As Integer
 
-    Private tb2text As String = My.Settings.キャプション
-    Private tb2text2 As String = My.Settings.キャプション
-
     Private P内前回更新日時 As DateTime
     Private P内出力前回更新日時 As DateTime
 
@@ -53,10 +50,8 @@ Public Class Form1
         CType(sender, System.Diagnostics.Process).Close() '終了したプロセスを閉じる
     End Sub
     Private Sub 終了処理()
-        tb2text = 止めるプログラムのタイトル.Text
-        tb2text2 = 止めるプログラムのタイトル.Text
         ' Needs an exact title match; no match gives 0.
-        hwnd = FindWindow(vbNullString, tb2text) '該当する開いているプログラムのハンドルを返す
+        hwnd = FindWindow(vbNullString, 止めるプログラムのタイトル.Text) '該当する開いているプログラムのハンドルを返す
 
         '------------- ------------- ------------- ------------- -------------
         終了送信() '終了を送る
